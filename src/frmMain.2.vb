@@ -14,10 +14,10 @@ Partial Public Class frmMain
     Dim DegreeF() As Single, DegreeC() As Single
 
     Dim Graph As GraphObject
-    Dim drawFont As System.Drawing.Font
-    Dim drawBrush As System.Drawing.SolidBrush
-    Dim whitePen As Pen, grayPen0 As Pen
-    Dim redPen As Pen
+    Dim drawFont As New System.Drawing.Font("Arial", 8)
+    Dim drawBrush As New System.Drawing.SolidBrush(Color.White)
+    Dim whitePen As New Pen(Color.White), grayPen0 As New Pen(Color.Gray)
+    Dim redPen As New Pen(Color.Red)
 
     Dim PictureWidth As Single
     Dim PictureHeight As Single

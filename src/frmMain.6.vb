@@ -455,9 +455,4 @@ Partial Public Class frmMain
         GetSerialPort()
     End Sub
 
-    Private Delegate Sub ColorCallback(ByVal cr0 As Color, ByVal c0 As Control)
-    Private Delegate Sub ComBoCallback(ByVal Ix0 As Integer, ByVal c0 As ComboBox)
-    Private Delegate Sub PicBoxCallback(ByVal c0 As PictureBox)
-    Private Delegate Sub UpdateUICallBack(ByVal MyText0 As String, ByVal c0 As Control)
-
 End Class
