@@ -21,9 +21,6 @@ Namespace Global.System.IO.Ports
         Private OvenF As Single = RoomF
         Private PortOpen As Boolean
 
-        Public Sub New()
-        End Sub
-
         Public Sub New(ByVal container As Global.System.ComponentModel.IContainer)
             container.Add(Me)
         End Sub
