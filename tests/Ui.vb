@@ -145,7 +145,7 @@ Module Ui
 
     ' Picks the port, connects and waits until the controller's programs fill the rows.
     Public Sub Connect(ByVal f As frmMain)
-        If f.cmdSwitch.Text = "Close" Then f.cmdSwitch.PerformClick()
+        Disconnect(f)
         f.ComboBox10.SelectedIndex = 0
         f.cmdSwitch.PerformClick()
         WaitFor(Function() myTextBox.All(Function(t) t.Text <> ""))
