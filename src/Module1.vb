@@ -69,9 +69,15 @@ Module Module1
         Dim f As String
         Dim p As String
 
-        ' fileName contains the full path.
-        f = System.IO.Path.GetFileName(fileName)
-        p = System.IO.Path.GetDirectoryName(fileName)
+        ' fileName contains the full path. A character that is illegal in paths makes the Path
+        ' methods throw, so that name is not OK either.
+        Try
+            f = System.IO.Path.GetFileName(fileName)
+            p = System.IO.Path.GetDirectoryName(fileName)
+        Catch ex As ArgumentException
+            FileNameIsOK = False
+            Exit Function
+        End Try
 
         ' use a method of the System.IO.Path class to validate 
         ' the name and parts of the path.

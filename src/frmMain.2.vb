@@ -42,7 +42,7 @@ Partial Public Class frmMain
         Dim SaveStr As String = ""
         Dim FileCount, i As Integer
         Dim nFileName As String = strFileName
-        Dim oStream As StreamWriter
+        Dim oStream As StreamWriter = Nothing
         Dim FileExt As String, FilenameWithoutExt As String
         Dim FilePath As String
         Dim ans As MsgBoxResult
@@ -100,6 +100,10 @@ Partial Public Class frmMain
                     oStream.Write(Trim(SaveStr))
                     oStream.Close()
                 End If
+            End If
+            If IsNothing(oStream) Then
+                MsgBox("There is no data!",, "Digital Epoxy Cure System")
+                Exit Sub
             End If
 
             ToolStripStatusLabel1.Text = "File (" & nFileName & ") saved."
@@ -205,6 +209,7 @@ Partial Public Class frmMain
         betweenMarkersY = PictureHeight / (Ymax - Ymin)
         ' Drawing done through CreateGraphics is erased on the next refresh, so Paint must redraw
         ' all stored readings.
+        If Not IsNothing(GraphObj_pic01) Then GraphObj_pic01.Dispose() ' The last call's Graphics is let go.
         GraphObj_pic01 = PictureBox1.CreateGraphics 'Picturebox1 Graphics
         GraphObj_pic01.PageUnit = GraphicsUnit.Pixel ' The Unit is pixel.
         ' Moving the origin to the bottom and flipping Y makes larger temperatures draw higher.
@@ -308,19 +313,23 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub SerialPort1_DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles SerialPort1.DataReceived
 
-        Dim l As String, strRead As String = ""
+        Dim l As String
+        Static strRead As String = ""
 
         Try
-            ' Chunks are appended only while each one contains CRLF; the first chunk without CRLF
-            ' ends the loop and is not added to strRead.
+            ' Chunks are appended until one comes without CRLF, which ends the loop. A reply whose
+            ' CRLF has not come yet stays in strRead for the next event.
             Do
                 l = SerialPort1.ReadExisting
-                If InStr(l, vbCrLf) = 0 Then Exit Do   ' If there is no Enter, exit loop!
                 strRead += l
+                If InStr(l, vbCrLf) = 0 Then Exit Do   ' If there is no Enter, exit loop!
             Loop
 
             If InStr(strRead, vbCrLf) > 0 Then
-                Call Parameter(strRead)
+                ' The reply is handled on the window's thread, where the graph and its readings are
+                ' painted.
+                Me.BeginInvoke(New Action(Of String)(AddressOf Parameter), strRead)
+                strRead = ""
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.OkOnly, "Digital Epoxy Cure System")
@@ -382,7 +391,7 @@ Partial Public Class frmMain
                 ReadType(0) = ReadType(0).Trim
                 ' The unit letter is the last character of the first trimmed line, so it is cut
                 ' off to leave the number; a reply "25.3C" gives "25.3" and takes the C branch.
-                strTmp = strRead.Substring(0, ReadType(0).Length - 1).Trim
+                strTmp = ReadType(0).Substring(0, ReadType(0).Length - 1).Trim
                 If IsNumeric(strTmp) Then
                     If InStr(ReadType(0), "F") > 0 Then
                         Call ProcessTemp(DegreeF, "F", strTmp)

@@ -255,7 +255,7 @@ Partial Public Class frmMain
                 Else
                     If CSng(c0.Text) < 0 Or CSng(c0.Text) > 199 Then
                         MsgBox("For Celsius, the value must between 0 to 199.(Esc to restore)",, "Digital Epoxy Cure System")
-                        c0.Text = "199"
+                        c0.Text = org
                         Return False
                     End If
                 End If
@@ -284,7 +284,7 @@ Partial Public Class frmMain
                 Else
                     If CSng(c0.Text) < 0 Or CSng(c0.Text) > 199 Then
                         MsgBox("For Celsius, the value must between 0 to 199.(Esc to restore)",, "Digital Epoxy Cure System")
-                        c0.Text = "199"
+                        c0.Text = org
                         Return False
                     End If
                 End If
@@ -356,15 +356,16 @@ Partial Public Class frmMain
     Private Sub OpenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenToolStripMenuItem.Click
         Dim MyUnit As Char, MyR0 As String, A As Integer = 1
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            If OpenFileDialog1.FileName <> "" And System.IO.File.Exists(OpenFileDialog1.FileName) And (System.IO.Path.GetExtension(OpenFileDialog1.FileName) = ".txt" Or System.IO.Path.GetExtension(OpenFileDialog1.FileName) = ".csv") Then
+            If OpenFileDialog1.FileName <> "" And System.IO.File.Exists(OpenFileDialog1.FileName) And (LCase(System.IO.Path.GetExtension(OpenFileDialog1.FileName)) = ".txt" Or LCase(System.IO.Path.GetExtension(OpenFileDialog1.FileName)) = ".csv") Then
                 If Not IsNothing(DegreeC) Or Not IsNothing(DegreeF) Then
                     If MsgBox("This will replace all the data, continue?", MsgBoxStyle.YesNo, "Digital Epoxy Cure System") = MsgBoxResult.No Then
                         Exit Sub
                     End If
                 End If
 
+                Dim sr As System.IO.StreamReader = Nothing
                 Try
-                    Dim sr As New System.IO.StreamReader(OpenFileDialog1.FileName)
+                    sr = New System.IO.StreamReader(OpenFileDialog1.FileName)
 
                     If sr.Peek > 0 Then MyUnit = CType(sr.ReadLine.Trim, Char)
                     If MyUnit = "C" Or MyUnit = "F" Then
@@ -411,6 +412,7 @@ Partial Public Class frmMain
                     End If
                     sr.Close()
                 Catch ex As Exception
+                    If Not IsNothing(sr) Then sr.Close()
                     MsgBox(ex.Message, MsgBoxStyle.OkOnly, "Digital Epoxy Cure System")
                     DegreeC = Nothing : DegreeF = Nothing
                     SetGraph(TempUnit)

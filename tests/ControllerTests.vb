@@ -44,6 +44,14 @@ Partial Public Class WindowTests
                  Assert.Contains(CSng(f.lbDegree.Text.Replace("°C", "")), run)
                  ' Heating toward 60 °C from room temperature.
                  Assert.True(run(run.Length - 1) > run(0))
+                 ' A reply that comes over two receive events is read whole, on the window's thread.
+                 Disconnect(f)
+                 f.btnPicClear.PerformClick()
+                 Arrive(f, "72.")
+                 Arrive(f, "5F" & vbCrLf)
+                 Assert.Null(Readings(f))
+                 WaitFor(Function() f.lbDegree.Text = "72.5°F")
+                 Assert.Equal({72.5F}, Readings(f))
              End Sub)
     End Sub
 

@@ -260,6 +260,8 @@ Partial Public Class WindowTests
                  Assert.Equal(3601, lines.Length)
                  Assert.Equal(unit, lines(0))
                  Assert.Equal("F" & vbCrLf & "1", File.ReadAllText(target))
+                 ' A name with a character that is illegal in paths is refused, not thrown on.
+                 Assert.False(FileNameIsOK(Path.GetDirectoryName(target) & "/auto" & vbNullChar & ".txt"))
              End Sub)
     End Sub
 

@@ -159,6 +159,18 @@ Module Ui
         Return Right(f.lbDegree.Text, 1)
     End Function
 
+    ' Puts text in the port's receive buffer and raises the receive event on a thread of its own, as
+    ' the port does; the handler must return without waiting for the window's thread.
+    Public Sub Arrive(ByVal f As frmMain, ByVal text As String)
+        Dim buffer As Text.StringBuilder = f.SerialPort1.GetType.GetField("Received", Hidden).GetValue(f.SerialPort1)
+        SyncLock buffer
+            buffer.Append(text)
+        End SyncLock
+        Dim port As New Thread(Sub() GetType(frmMain).GetMethod("SerialPort1_DataReceived", Hidden).Invoke(f, {f.SerialPort1, Nothing}))
+        port.Start()
+        Assert.True(port.Join(2000), "the receive event waits for the window")
+    End Sub
+
     Public Sub Disconnect(ByVal f As frmMain)
         If f.cmdSwitch.Text = "Close" Then f.cmdSwitch.PerformClick()
     End Sub
