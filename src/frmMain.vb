@@ -63,7 +63,7 @@ Partial Public Class frmMain
     Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
     Friend WithEvents lbDegree As System.Windows.Forms.Label
 
-    '==== PART TWO : THREAD SAFE INVOKING ====
+    ' Thread-safe invoking:
     '     PicBoxCallback: Thread-safe Picturebox.Refresh
     '     UpdateUI: Thread-safe Textbox.Text
     '     ColorCallBack: Thread-safe Textbox.ForeColor
@@ -86,7 +86,6 @@ Partial Public Class frmMain
     End Sub
 
 
-    'DLGT 2
     'UpdateUI: Thread-Safe TextBox.Text Update
     Delegate Sub UpdateUICallBack(ByVal MyText As String, ByVal c As System.Windows.Forms.Control)
     Private Sub UpdateUI(ByVal MyText As String, ByVal c As Windows.Forms.Control)
@@ -101,7 +100,6 @@ Partial Public Class frmMain
     End Sub
 
 
-    'DLGT 4
     'Thread-Safe ComboBox.Index Update
     Delegate Sub ComBoCallback(ByVal Ix As Integer, ByVal c As System.Windows.Forms.ComboBox)
     Private Sub UpdateCBIndex(ByVal Ix As Integer, ByVal c As System.Windows.Forms.ComboBox)
@@ -117,7 +115,6 @@ Partial Public Class frmMain
     End Sub
 
 
-    'DLGT 5
     'UpdateFColor: Thread-safe update the ForeColor of a control
     Delegate Sub ColorCallback(ByVal cr As System.Drawing.Color, ByVal c As System.Windows.Forms.Control)
     Private Sub UpdateFColor(ByVal cr As System.Drawing.Color, ByVal c As System.Windows.Forms.Control)
@@ -137,7 +134,7 @@ Partial Public Class frmMain
         SetGraph(TempUnit)
     End Sub
 
-    'PART FOUR: SELECT COM PORTS IN COMBO BOX10
+    'Select COM ports in ComboBox10
     Private Sub GetSerialPort()
         ' Clearing first lets this run again without listing a port twice.
         ComboBox10.Items.Clear()
