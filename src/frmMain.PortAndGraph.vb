@@ -4,7 +4,6 @@ Imports System.IO
 Imports System.IO.Ports
 
 Partial Public Class frmMain
-    Inherits System.Windows.Forms.Form
 
     Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox

@@ -1,7 +1,6 @@
 Imports System.ComponentModel
 
 Partial Public Class frmMain
-    Inherits System.Windows.Forms.Form
 
 
     ' Handles the SendX button

@@ -1,5 +1,4 @@
 Partial Public Class frmMain
-    Inherits System.Windows.Forms.Form
 
     Friend WithEvents TextBox93 As System.Windows.Forms.TextBox
     Friend WithEvents TextBox91 As System.Windows.Forms.TextBox

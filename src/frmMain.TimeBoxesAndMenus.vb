@@ -1,5 +1,4 @@
 Partial Public Class frmMain
-    Inherits System.Windows.Forms.Form
 
     Friend WithEvents TextBox94 As System.Windows.Forms.TextBox
     Friend WithEvents TextBox92 As System.Windows.Forms.TextBox

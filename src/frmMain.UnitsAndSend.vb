@@ -1,5 +1,4 @@
 Partial Public Class frmMain
-    Inherits System.Windows.Forms.Form
 
     ''' <summary>
     ''' Converts the two temperature boxes of segment 4 whenever the unit changes, then marks in red

@@ -3,7 +3,6 @@ Imports System.Drawing.Drawing2D
 Imports System.IO.Ports
 
 Partial Public Class frmMain
-    Inherits System.Windows.Forms.Form
 
     Friend WithEvents TextBox21 As System.Windows.Forms.TextBox
     Friend WithEvents ComboBox2 As System.Windows.Forms.ComboBox
