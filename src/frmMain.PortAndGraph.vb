@@ -44,7 +44,6 @@ Partial Public Class frmMain
         Dim oStream As StreamWriter = Nothing
         Dim FileExt As String, FilenameWithoutExt As String
         Dim FilePath As String
-        Dim ans As MsgBoxResult
 
         If Dir(nFileName) <> "" Then
 
@@ -66,8 +65,7 @@ Partial Public Class frmMain
                     Exit Sub
                 End If
             Else
-                ans = MsgBox("The file exist, do you want to replace it?", MsgBoxStyle.YesNo, "Digital Epoxy Cure System")
-                If ans = 7 Then Exit Sub ' When AutoSave is false and answer is No, Exit without saving.
+                If MsgBox("The file exist, do you want to replace it?", MsgBoxStyle.YesNo, "Digital Epoxy Cure System") = MsgBoxResult.No Then Exit Sub ' When AutoSave is false and answer is No, Exit without saving.
             End If
         End If
 
@@ -161,7 +159,7 @@ Partial Public Class frmMain
         Dim i As Integer = 0
 
         XRange = 60 : XStep = 12
-        If CStr(Unit) = "C" Then
+        If Unit = "C" Then
             If Not IsNothing(DegreeC) Then
                 i = UBound(DegreeC)
             End If
@@ -201,8 +199,8 @@ Partial Public Class frmMain
         Ymin = Graph.MinY
         Ymax = Graph.MaxY
 
-        PictureWidth = CSng(PictureBox1.Width - 2 * BORDER_SPACE_X_Pixel)
-        PictureHeight = CSng(PictureBox1.Height - 2 * BORDER_SPACE_Y_Pixel)
+        PictureWidth = PictureBox1.Width - 2 * BORDER_SPACE_X_Pixel
+        PictureHeight = PictureBox1.Height - 2 * BORDER_SPACE_Y_Pixel
 
         betweenMarkersX = PictureWidth / (Xmax - Xmin)
         betweenMarkersY = PictureHeight / (Ymax - Ymin)
@@ -372,13 +370,13 @@ Partial Public Class frmMain
                     strReadSub = Split(ReadSubType(1), ",")
                     ReadCombo(i) = strReadSub(0)
                     If strReadSub(0) = "F" Then  'set Fahrenheit to combobox's index0
-                        UpdateCBIndex(0, CType(myComBo(i), ComboBox))
+                        UpdateCBIndex(0, myComBo(i))
                     Else 'this is celsius
-                        UpdateCBIndex(1, CType(myComBo(i), ComboBox))
+                        UpdateCBIndex(1, myComBo(i))
                     End If
 
                     For j = 1 To UBound(strReadSub) Step 1
-                        UpdateUI(strReadSub(j), CType(myTextBox(NoOfRec), TextBox))
+                        UpdateUI(strReadSub(j), myTextBox(NoOfRec))
                         ReadText(NoOfRec) = strReadSub(j)
                         NoOfRec += 1
                     Next
@@ -475,11 +473,11 @@ Partial Public Class frmMain
         Dim i, j, CTBIndex As Integer
         CTBIndex = 0 'UpdateTime
         For i = 0 To 9
-            CType(myComBo(i), ComboBox).ForeColor = Control.DefaultForeColor 'Combobox color reset
+            myComBo(i).ForeColor = Control.DefaultForeColor 'Combobox color reset
 
             For j = 0 To 3
-                CType(myTextBox(CTBIndex), TextBox).ForeColor = Control.DefaultForeColor 'text color reset
-                UpdateUI(CC, CType(myTextBox(CTBIndex), TextBox))
+                myTextBox(CTBIndex).ForeColor = Control.DefaultForeColor 'text color reset
+                UpdateUI(CC, myTextBox(CTBIndex))
                 CTBIndex += 1
             Next
         Next
@@ -491,7 +489,7 @@ Partial Public Class frmMain
         ' settings read.
         ReadCombo = Nothing : ReadText = Nothing
         For i = 0 To 9
-            CType(myComBo(i), ComboBox).SelectedIndex = 0
+            myComBo(i).SelectedIndex = 0
         Next
         SetText()
     End Sub

@@ -137,14 +137,12 @@ Partial Public Class frmMain
     Private Sub GetSerialPort()
         ' Clearing first lets this run again without listing a port twice.
         ComboBox10.Items.Clear()
-        Dim sPort As String
         Dim i As Integer
         ' The array is empty when no ports exist. Its order is not guaranteed to be sorted, so
         ' index 0 is not necessarily the lowest COM number.
         Dim ports() As String = IO.Ports.SerialPort.GetPortNames()
         For i = 0 To ports.Length - 1
-            sPort = ports(i)
-            ComboBox10.Items.Add(sPort)
+            ComboBox10.Items.Add(ports(i))
         Next
         ' With no ports the combo keeps SelectedIndex -1, so code that reads the chosen port must
         ' allow for no selection.
