@@ -120,7 +120,7 @@ Partial Class frmMain
         Me.btnRedraw = New System.Windows.Forms.Button()
         Me.chkSave = New System.Windows.Forms.CheckBox()
         Me.txtSaveTo = New System.Windows.Forms.TextBox()
-        Me.Button3 = New System.Windows.Forms.Button()
+        Me.btnSaveTo = New System.Windows.Forms.Button()
         Me.btnExit = New System.Windows.Forms.Button()
         Me.StatusStrip1 = New System.Windows.Forms.StatusStrip()
         Me.ToolStripStatusLabel1 = New System.Windows.Forms.ToolStripStatusLabel()
@@ -859,7 +859,7 @@ Partial Class frmMain
         Me.GroupBox2.Controls.Add(Me.btnRedraw)
         Me.GroupBox2.Controls.Add(Me.chkSave)
         Me.GroupBox2.Controls.Add(Me.txtSaveTo)
-        Me.GroupBox2.Controls.Add(Me.Button3)
+        Me.GroupBox2.Controls.Add(Me.btnSaveTo)
         Me.GroupBox2.Location = New System.Drawing.Point(400, 30)
         Me.GroupBox2.Name = "GroupBox2"
         Me.GroupBox2.Size = New System.Drawing.Size(600, 540)
@@ -926,14 +926,14 @@ Partial Class frmMain
         Me.txtSaveTo.Size = New System.Drawing.Size(256, 20)
         Me.txtSaveTo.TabIndex = 81
         '
-        'Button3
+        'btnSaveTo
         '
-        Me.Button3.Location = New System.Drawing.Point(552, 504)
-        Me.Button3.Name = "Button3"
-        Me.Button3.Size = New System.Drawing.Size(36, 25)
-        Me.Button3.TabIndex = 82
-        Me.Button3.Text = "..."
-        Me.Button3.UseVisualStyleBackColor = True
+        Me.btnSaveTo.Location = New System.Drawing.Point(552, 504)
+        Me.btnSaveTo.Name = "btnSaveTo"
+        Me.btnSaveTo.Size = New System.Drawing.Size(36, 25)
+        Me.btnSaveTo.TabIndex = 82
+        Me.btnSaveTo.Text = "..."
+        Me.btnSaveTo.UseVisualStyleBackColor = True
         '
         'btnExit
         '

@@ -57,7 +57,7 @@ Partial Public Class frmMain
     Friend WithEvents btnRedraw As System.Windows.Forms.Button
     Friend WithEvents chkSave As System.Windows.Forms.CheckBox
     Friend WithEvents txtSaveTo As System.Windows.Forms.TextBox
-    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents btnSaveTo As System.Windows.Forms.Button
     Friend WithEvents btnRescan As System.Windows.Forms.Button
     Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
     Friend WithEvents lbDegree As System.Windows.Forms.Label

@@ -234,17 +234,17 @@ Partial Public Class WindowTests
     <Fact>
     Public Sub AFullRunIsAutoSavedUnderAFreeNameAndANewRunStarts()
         OnUi(Sub(f)
-                 ' The name is chosen when auto-save is ticked, or with Button3.
+                 ' The name is chosen when auto-save is ticked, or with btnSaveTo.
                  Dim target As String = TempFile("auto.txt", {"F", "1"})
                  f.chkSave.Checked = False
                  f.txtSaveTo.Text = ""
                  FileNames.Enqueue(target)
                  f.chkSave.Checked = True
                  Assert.Equal(target, f.txtSaveTo.Text)
-                 f.Button3.PerformClick()
+                 f.btnSaveTo.PerformClick()
                  Assert.Equal("", f.txtSaveTo.Text)
                  FileNames.Enqueue(target)
-                 f.Button3.PerformClick()
+                 f.btnSaveTo.PerformClick()
                  Assert.Equal(target, f.txtSaveTo.Text)
 
                  Connect(f)
