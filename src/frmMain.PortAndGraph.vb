@@ -216,55 +216,55 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub PictureBox1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PictureBox1.Paint
-        Dim GraphObj_AxisX As Graphics = e.Graphics
+        Dim GraphObj_Paint As Graphics = e.Graphics
         Dim i As Single
 
-        GraphObj_AxisX.PageUnit = GraphicsUnit.Pixel ' Graphics measured in pixel
+        GraphObj_Paint.PageUnit = GraphicsUnit.Pixel ' Graphics measured in pixel
         ' Below an XRange of 600 the X labels are reading indices shown as seconds. From 600 up
         ' they are divided by 60 and shown as minutes.
         For i = Xmin To Xmax Step Xmax / XStep
 
             If XRange < 600 Then 'sec
-                GraphObj_AxisX.DrawString(Trim(Str(i)), drawFont, drawBrush, XinPixel(i) - 3 * Len(Trim(Str(i))), YinPixel(Ymax) - 12)
+                GraphObj_Paint.DrawString(Trim(Str(i)), drawFont, drawBrush, XinPixel(i) - 3 * Len(Trim(Str(i))), YinPixel(Ymax) - 12)
             Else
-                GraphObj_AxisX.DrawString(Trim(Str(i / 60)), drawFont, drawBrush, XinPixel(i) - 3 * Len(Trim(Str(i / 60))), YinPixel(Ymax) - 12)
+                GraphObj_Paint.DrawString(Trim(Str(i / 60)), drawFont, drawBrush, XinPixel(i) - 3 * Len(Trim(Str(i / 60))), YinPixel(Ymax) - 12)
             End If
         Next
 
         ' Text is placed before the flip, so each label prints Ymax + Ymin minus its unflipped
         ' height, which puts the right value beside the flipped grid line.
         For i = Ymin To Ymax Step 20
-            GraphObj_AxisX.DrawString(Trim(Str(-scaleFactorY * i + Ymax + Ymin)), drawFont, drawBrush, XinPixel(scaleFactorX) - 9 - 4 * Len(Trim(Str(-scaleFactorY * i + Ymax + Ymin))), YinPixel(scaleFactorY * i) - 20)
+            GraphObj_Paint.DrawString(Trim(Str(-scaleFactorY * i + Ymax + Ymin)), drawFont, drawBrush, XinPixel(scaleFactorX) - 9 - 4 * Len(Trim(Str(-scaleFactorY * i + Ymax + Ymin))), YinPixel(scaleFactorY * i) - 20)
         Next
 
-        GraphObj_AxisX.DrawString("(°" & CStr(TempUnit) & ")", drawFont, drawBrush, XinPixel(0) - 24, YinPixel(Ymax) - 7)
+        GraphObj_Paint.DrawString("(°" & CStr(TempUnit) & ")", drawFont, drawBrush, XinPixel(0) - 24, YinPixel(Ymax) - 7)
         If XRange < 600 Then
-            GraphObj_AxisX.DrawString(CStr(XRange) & "sec.(60min. Max)", drawFont, drawBrush, XinPixel(Xmax) - 80, YinPixel(Ymax) - 2)
+            GraphObj_Paint.DrawString(CStr(XRange) & "sec.(60min. Max)", drawFont, drawBrush, XinPixel(Xmax) - 80, YinPixel(Ymax) - 2)
         Else
-            GraphObj_AxisX.DrawString(CStr(XRange / 60) & "min.(60min. Max)", drawFont, drawBrush, XinPixel(Xmax) - 80, YinPixel(Ymax) - 2)
+            GraphObj_Paint.DrawString(CStr(XRange / 60) & "min.(60min. Max)", drawFont, drawBrush, XinPixel(Xmax) - 80, YinPixel(Ymax) - 2)
         End If
 
         ' The flip comes after all text so labels are not drawn upside down.
-        GraphObj_AxisX.TranslateTransform(0, PictureBox1.Height)
-        GraphObj_AxisX.ScaleTransform(1, -1)
+        GraphObj_Paint.TranslateTransform(0, PictureBox1.Height)
+        GraphObj_Paint.ScaleTransform(1, -1)
 
-        GraphObj_AxisX.DrawLine(whitePen, XinPixel(Xmin), YinPixel(0), XinPixel(Xmax) + 5, YinPixel(0)) 'X" Axis line.
-        GraphObj_AxisX.DrawLine(whitePen, XinPixel(Xmax) + 5, YinPixel(0), XinPixel(Xmax), YinPixel(0) - 3) 'arrow upline.
-        GraphObj_AxisX.DrawLine(whitePen, XinPixel(Xmax) + 5, YinPixel(0), XinPixel(Xmax), YinPixel(0) + 3) 'arrow downline.
+        GraphObj_Paint.DrawLine(whitePen, XinPixel(Xmin), YinPixel(0), XinPixel(Xmax) + 5, YinPixel(0)) 'X" Axis line.
+        GraphObj_Paint.DrawLine(whitePen, XinPixel(Xmax) + 5, YinPixel(0), XinPixel(Xmax), YinPixel(0) - 3) 'arrow upline.
+        GraphObj_Paint.DrawLine(whitePen, XinPixel(Xmax) + 5, YinPixel(0), XinPixel(Xmax), YinPixel(0) + 3) 'arrow downline.
 
-        GraphObj_AxisX.DrawLine(whitePen, XinPixel(Xmin), YinPixel(Ymin), XinPixel(Xmin), YinPixel(Ymax) + 5) 'Y" Axis line. 
-        GraphObj_AxisX.DrawLine(whitePen, XinPixel(Xmin), YinPixel(Ymax) + 5, XinPixel(Xmin) - 3, YinPixel(Ymax)) 'arrow leftup.
-        GraphObj_AxisX.DrawLine(whitePen, XinPixel(Xmin), YinPixel(Ymax) + 5, XinPixel(Xmin) + 3, YinPixel(Ymax)) 'arrow rightup.
+        GraphObj_Paint.DrawLine(whitePen, XinPixel(Xmin), YinPixel(Ymin), XinPixel(Xmin), YinPixel(Ymax) + 5) 'Y" Axis line. 
+        GraphObj_Paint.DrawLine(whitePen, XinPixel(Xmin), YinPixel(Ymax) + 5, XinPixel(Xmin) - 3, YinPixel(Ymax)) 'arrow leftup.
+        GraphObj_Paint.DrawLine(whitePen, XinPixel(Xmin), YinPixel(Ymax) + 5, XinPixel(Xmin) + 3, YinPixel(Ymax)) 'arrow rightup.
 
         grayPen0.DashStyle = Drawing2D.DashStyle.Dash
         For i = Xmin To Xmax Step Xmax / XStep
             If Not (i = 0) Then
-                GraphObj_AxisX.DrawLine(grayPen0, XinPixel(i), YinPixel(Ymin), XinPixel(i), YinPixel(Ymax))
+                GraphObj_Paint.DrawLine(grayPen0, XinPixel(i), YinPixel(Ymin), XinPixel(i), YinPixel(Ymax))
             End If
         Next
         For i = Ymin To Ymax Step 20
             If Not (i = 0) Then
-                GraphObj_AxisX.DrawLine(grayPen0, XinPixel(Xmin), YinPixel(scaleFactorY * i), XinPixel(Xmax), YinPixel(scaleFactorY * i))
+                GraphObj_Paint.DrawLine(grayPen0, XinPixel(Xmin), YinPixel(scaleFactorY * i), XinPixel(Xmax), YinPixel(scaleFactorY * i))
             End If
         Next
         grayPen0.DashStyle = Drawing2D.DashStyle.Solid
@@ -276,7 +276,7 @@ Partial Public Class frmMain
                     For i = 0 To UBound(DegreeC) - 1
                         Px0 = i : Py0 = DegreeC(i)
                         Px1 = i + 1 : Py1 = DegreeC(Px1)
-                        GraphObj_AxisX.DrawLine(redPen, XinPixel(Px0), YinPixel(Py0), XinPixel(Px1), YinPixel(Py1))
+                        GraphObj_Paint.DrawLine(redPen, XinPixel(Px0), YinPixel(Py0), XinPixel(Px1), YinPixel(Py1))
                     Next
 
                 End If
@@ -287,7 +287,7 @@ Partial Public Class frmMain
                     For i = 0 To UBound(DegreeF) - 1
                         Px0 = i : Py0 = DegreeF(i)
                         Px1 = i + 1 : Py1 = DegreeF(Px1)
-                        GraphObj_AxisX.DrawLine(redPen, XinPixel(Px0), YinPixel(Py0), XinPixel(Px1), YinPixel(Py1))
+                        GraphObj_Paint.DrawLine(redPen, XinPixel(Px0), YinPixel(Py0), XinPixel(Px1), YinPixel(Py1))
                     Next
 
                 End If
@@ -403,12 +403,12 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    Private Sub ProcessTemp(ByRef Degree() As Single, ByVal TempUnit01 As Char, ByVal strTmp As String)
+    Private Sub ProcessTemp(ByRef Degree() As Single, ByVal Unit As Char, ByVal strTmp As String)
         Try
             ' A reading in a different unit discards both arrays and rebuilds the axes, so one run
             ' never mixes C and F.
-            If TempUnit01 <> TempUnit Then
-                TempUnit = TempUnit01
+            If Unit <> TempUnit Then
+                TempUnit = Unit
                 DegreeC = Nothing : DegreeF = Nothing
                 SetGraph(TempUnit)
                 PicBoxRefresh(PictureBox1)
