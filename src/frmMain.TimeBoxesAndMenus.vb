@@ -434,7 +434,7 @@ Partial Public Class frmMain
         My.Forms.AboutBox1.ShowDialog()
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveTo.Click
+    Private Sub btnSaveTo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveTo.Click
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             If SaveFileDialog1.FileName <> "" Then txtSaveTo.Text = SaveFileDialog1.FileName
         Else
